@@ -15,6 +15,7 @@ Partial Public Class RptMT2731_Out
     ''' counted.
     ''' </summary>
     Private mintDitailMax As Integer = gdtbMain.Rows.Count          '最大行数
+    Private mintTenpoCD As Integer                                  '店計の店舗番号（店舗ヘッダーで控える）
 
     ''' <summary>
     ''' Sections stay Nothing until assigned; WithEvents hooks their Handles clauses only on

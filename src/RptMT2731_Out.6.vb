@@ -177,6 +177,7 @@ Partial Public Class RptMT2731_Out
         x = 2
         ''項目名
         lblHTenpo.Text = gudt帳票ヘッダー項目Data(x).mstrHeaderNm1
+        mintTenpoCD = CInt(lblH_TENPO_CD.Text)
         lblHBunri.Text = gudt帳票ヘッダー項目Data(x).mstrHeaderNm3
         lblHBunriNm.Text = gudt帳票ヘッダー項目Data(x).mstrHeaderNm4
 
@@ -241,10 +242,11 @@ Partial Public Class RptMT2731_Out
         txtTZKYAKU12.Text = "0"
         txtTZKYAKU13.Text = "0"
 
-        ' The store code label must hold a number. Rows.Find needs a primary key on
-        ' gdtbTenpoTotal, a single integer store-code column matching this one-element key array,
+        ' The store code comes from the group header: by the time this footer is formatted the
+        ' next store's row has already been fetched into lblH_TENPO_CD. Rows.Find needs a primary
+        ' key on gdtbTenpoTotal, a single store-code column matching this one-element key array,
         ' or it throws.
-        ksCode = CInt(lblH_TENPO_CD.Text)
+        ksCode = mintTenpoCD
         ks_code(0) = ksCode
         KsDrow = gdtbTenpoTotal.Rows.Find(ks_code)
 
