@@ -64,7 +64,7 @@ Partial Public Class RptMT2731_Out
                         ' other than 99999 and flag 10, item 1 adds two rows and intJ rises by
                         ' two.
                         If .gudt項目Data(intI).mintFlag = 10 _
-                         Or .gudt項目Data(intI).mintFlag = 10 Then
+                         Or .gudt項目Data(intI).mintFlag = 11 Then
 
                             intJ += 1
 
