@@ -92,7 +92,7 @@ Public Class Frmプリント範囲
         rpt.Run()
         gcntFP.Visible = False
 
-        Dim frm As New Form With {.Text = gHeaderTitle, .Size = New Size(1280, 900)}
+        Dim frm As New Form With {.Text = gHeaderTitle, .Size = New Size(1440, 900), .WindowState = FormWindowState.Maximized}
         frm.Controls.Add(New DataDynamics.ActiveReports.Viewer.Viewer With {.Dock = DockStyle.Fill, .Document = rpt.Document})
         frm.Show()
     End Sub
