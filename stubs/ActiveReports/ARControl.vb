@@ -21,7 +21,7 @@ Public Class ARControl
     Friend Property Alignment As StringAlignment
     Friend Property DataField As String = ""
     Friend Property OutputFormat As String = ""
-    ''' <summary>SubTotal（グループ計）、GrandTotal（総計）、PageCount（頁）</summary>
+    ''' <summary>SubTotal（グループ計）、PageCount（頁）</summary>
     Friend Property SummaryType As String = ""
     Friend mSum As Decimal
 

@@ -110,13 +110,13 @@ Public Class ActiveReport
     Private Iterator Function SummaryControls() As IEnumerable(Of ARControl)
         For Each s In Sections
             For Each ctl In s.Controls
-                If ctl.DataField <> "" AndAlso (ctl.SummaryType = "SubTotal" OrElse ctl.SummaryType = "GrandTotal") Then Yield ctl
+                If ctl.DataField <> "" AndAlso ctl.SummaryType = "SubTotal" Then Yield ctl
             Next
         Next
     End Function
 
     Private Sub ResetSums()
-        For Each ctl In SummaryControls().Where(Function(c) c.SummaryType = "SubTotal")
+        For Each ctl In SummaryControls()
             ctl.mSum = 0
         Next
     End Sub
