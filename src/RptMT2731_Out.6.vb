@@ -100,13 +100,11 @@ Partial Public Class RptMT2731_Out
     Private Sub GrpHeadTENPO_Format(ByVal sender As Object, ByVal e As System.EventArgs) Handles GrpHeadTENPO.Format
 
         ' Despite the names, fs is the bold font and fsB the regular one. Months whose blnADD is
-        ' set are drawn in bold.
-        Dim fs As System.Drawing.Font
-        Dim fsB As System.Drawing.Font
+        ' set are drawn in bold. Both are made once per report and shared by every store.
 
         'フォント
-        fs = New System.Drawing.Font("MS UI Gothic", 9, System.Drawing.FontStyle.Bold)
-        fsB = New System.Drawing.Font("MS UI Gothic", 9, System.Drawing.FontStyle.Regular)
+        Static fs As New System.Drawing.Font("MS UI Gothic", 9, System.Drawing.FontStyle.Bold)
+        Static fsB As New System.Drawing.Font("MS UI Gothic", 9, System.Drawing.FontStyle.Regular)
 
         '月フォント
         If gMonth(1).blnADD Then
