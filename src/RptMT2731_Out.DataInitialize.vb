@@ -10,7 +10,7 @@ Partial Public Class RptMT2731_Out
     ''' Runs once before any record is read. gintIniTotalPage and the header globals must already be
     ''' set by the caller, since they are read here.
     ''' </summary>
-    Private Sub RptMT2701_Out_DataInitialize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.DataInitialize
+    Private Sub RptMT2731_Out_DataInitialize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.DataInitialize
 
         '２０１１／１２／２８ ADD START  総ページ数が1なら非表示
         If (gintIniTotalPage = 1) Then

@@ -5,7 +5,7 @@ Partial Public Class RptMT2731_Out
     ''' ActiveReports raises this once per detail line. Each call fills the report fields from row
     ''' mintI of gdtbMain, then advances mintI. The rows must be ready before printing starts.
     ''' </summary>
-    Private Sub RptMT2701_Out_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles Me.FetchData
+    Private Sub RptMT2731_Out_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles Me.FetchData
 
         Dim intWk1 As Integer = ModMT2731_Main.gdtbMain.Columns.Count
         Dim i As Integer
