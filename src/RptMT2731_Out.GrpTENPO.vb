@@ -99,73 +99,73 @@ Partial Public Class RptMT2731_Out
     ''' </summary>
     Private Sub GrpHeadTENPO_Format(ByVal sender As Object, ByVal e As System.EventArgs) Handles GrpHeadTENPO.Format
 
-        ' Despite the names, fs is the bold font and fsB the regular one. Months whose blnADD is
-        ' set are drawn in bold. Both are made once per report and shared by every store.
+        ' Months whose blnADD is set are drawn in bold. Both fonts are made once per report and
+        ' shared by every store.
 
         'フォント
-        Static fs As New System.Drawing.Font("MS UI Gothic", 9, System.Drawing.FontStyle.Bold)
-        Static fsB As New System.Drawing.Font("MS UI Gothic", 9, System.Drawing.FontStyle.Regular)
+        Static fsBold As New System.Drawing.Font("MS UI Gothic", 9, System.Drawing.FontStyle.Bold)
+        Static fsRegular As New System.Drawing.Font("MS UI Gothic", 9, System.Drawing.FontStyle.Regular)
 
         '月フォント
         If gMonth(1).blnADD Then
-            Me.txtHDATE01.Font = fs
+            Me.txtHDATE01.Font = fsBold
         Else
-            Me.txtHDATE01.Font = fsB
+            Me.txtHDATE01.Font = fsRegular
         End If
         If gMonth(2).blnADD Then
-            Me.txtHDATE02.Font = fs
+            Me.txtHDATE02.Font = fsBold
         Else
-            Me.txtHDATE02.Font = fsB
+            Me.txtHDATE02.Font = fsRegular
         End If
         If gMonth(3).blnADD Then
-            Me.txtHDATE03.Font = fs
+            Me.txtHDATE03.Font = fsBold
         Else
-            Me.txtHDATE03.Font = fsB
+            Me.txtHDATE03.Font = fsRegular
         End If
         If gMonth(4).blnADD Then
-            Me.txtHDATE04.Font = fs
+            Me.txtHDATE04.Font = fsBold
         Else
-            Me.txtHDATE04.Font = fsB
+            Me.txtHDATE04.Font = fsRegular
         End If
         If gMonth(5).blnADD Then
-            Me.txtHDATE05.Font = fs
+            Me.txtHDATE05.Font = fsBold
         Else
-            Me.txtHDATE05.Font = fsB
+            Me.txtHDATE05.Font = fsRegular
         End If
         If gMonth(6).blnADD Then
-            Me.txtHDATE06.Font = fs
+            Me.txtHDATE06.Font = fsBold
         Else
-            Me.txtHDATE06.Font = fsB
+            Me.txtHDATE06.Font = fsRegular
         End If
         If gMonth(7).blnADD Then
-            Me.txtHDATE07.Font = fs
+            Me.txtHDATE07.Font = fsBold
         Else
-            Me.txtHDATE07.Font = fsB
+            Me.txtHDATE07.Font = fsRegular
         End If
         If gMonth(8).blnADD Then
-            Me.txtHDATE08.Font = fs
+            Me.txtHDATE08.Font = fsBold
         Else
-            Me.txtHDATE08.Font = fsB
+            Me.txtHDATE08.Font = fsRegular
         End If
         If gMonth(9).blnADD Then
-            Me.txtHDATE09.Font = fs
+            Me.txtHDATE09.Font = fsBold
         Else
-            Me.txtHDATE09.Font = fsB
+            Me.txtHDATE09.Font = fsRegular
         End If
         If gMonth(10).blnADD Then
-            Me.txtHDATE10.Font = fs
+            Me.txtHDATE10.Font = fsBold
         Else
-            Me.txtHDATE10.Font = fsB
+            Me.txtHDATE10.Font = fsRegular
         End If
         If gMonth(11).blnADD Then
-            Me.txtHDATE11.Font = fs
+            Me.txtHDATE11.Font = fsBold
         Else
-            Me.txtHDATE11.Font = fsB
+            Me.txtHDATE11.Font = fsRegular
         End If
         If gMonth(12).blnADD Then
-            Me.txtHDATE12.Font = fs
+            Me.txtHDATE12.Font = fsBold
         Else
-            Me.txtHDATE12.Font = fsB
+            Me.txtHDATE12.Font = fsRegular
         End If
 
         'テキスト
