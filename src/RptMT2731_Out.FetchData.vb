@@ -7,13 +7,6 @@ Partial Public Class RptMT2731_Out
     ''' </summary>
     Private Sub RptMT2731_Out_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles Me.FetchData
 
-        Dim intWk1 As Integer = ModMT2731_Main.gdtbMain.Columns.Count
-        Dim i As Integer
-        Dim strKEY_NO(0) As Object
-
-        '出力行の空ｶｳﾝﾄ　
-        i = 0
-
         '行ブレイク
         If mintI > mintDitailMax - 1 Then
             ' Reaching the row limit ends the report here, before any row is read, so

@@ -205,7 +205,6 @@ Partial Public Class RptMT2731_Out
         '客数集計用
         Dim ks_code(0) As Object
         Dim KsDrow As DataRow
-        Dim ksCode As Integer
 
 
         '客数初期
@@ -244,8 +243,7 @@ Partial Public Class RptMT2731_Out
         ' next store's row has already been fetched into lblH_TENPO_CD. Rows.Find needs a primary
         ' key on gdtbTenpoTotal, a single store-code column matching this one-element key array,
         ' or it throws.
-        ksCode = mintTenpoCD
-        ks_code(0) = ksCode
+        ks_code(0) = mintTenpoCD
         KsDrow = gdtbTenpoTotal.Rows.Find(ks_code)
 
         ' With no matching row, the zeros set above stay in place.
