@@ -61,7 +61,7 @@ Partial Public Class RptMT2731_Out
                         End If
 
                         ' This block is separate from the one above, not an Else. With gintIni処理店舗
-                        ' other than 99999 and flag 10, item 1 adds two rows and intJ rises by
+                        ' other than 99999 and flag 10 or 11, item 1 adds two rows and intJ rises by
                         ' two.
                         If .gudt項目Data(intI).mintFlag = 10 _
                          Or .gudt項目Data(intI).mintFlag = 11 Then
