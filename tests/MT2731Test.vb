@@ -4,7 +4,7 @@ Imports DataDynamics.ActiveReports.Viewer
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' MT2731 の仕事ごとのテスト。見本の入力を読んで印刷範囲画面を開き、印刷ボタンで作った
+''' MT2731 の機能ごとのテスト。見本の入力を読んで印刷範囲画面を開き、印刷ボタンで作った
 ''' プレビューの Document の印字を確かめる。
 ''' </summary>
 Public Class MT2731Test
